@@ -27,16 +27,16 @@ Partial Public Class IP_PettyCash
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
+            Dim hospitalDto As New HospitalDto
+            Dim hospitalBo As New HospitalBLL
+            Dim hospitalBoCriteria As New Criteria
+
+            hospitalDto = hospitalBo.Retrieve(hospitalBoCriteria)(0)
+            decimalCount = Convert.ToDecimal(hospitalDto.HospitalDecimal)
             If Not IsPostBack Then
                 _HospSettingDto = _SettingsBLL.GetHospitalSettings()
 
                 Dim localGenFun As New GenFunction
-                Dim hospitalDto As New HospitalDto
-                Dim hospitalBo As New HospitalBLL
-                Dim hospitalBoCriteria As New Criteria
-
-                hospitalDto = hospitalBo.Retrieve(hospitalBoCriteria)(0)
-                decimalCount = Convert.ToDecimal(hospitalDto.HospitalDecimal)
 
                 localGenFun.CheckSession()
                 Dim d As DateTime
@@ -265,7 +265,7 @@ Partial Public Class IP_PettyCash
             End If
             _OPPettyCashDto.DoCode = Me.hdnDocode.Value
             _OPPettyCashDto.PCN_AMOUNT = Me.txtAmount.Value
-            _OPPettyCashDto.PCC_DESC = Me.txtDescription.Value.Replace("'", "''")
+            _OPPettyCashDto.PCC_DESC = Me.txtDescription.Value
             Dim sNo As String = IPPettyCashBLL.GetSlNo(DateTime.Now.Year, Session("HoCode").ToString)
             sNo = sNo.Remove(0, 2)
             sNo = sNo.Insert(0, Session("HoCode").ToString)
@@ -310,7 +310,7 @@ Partial Public Class IP_PettyCash
             End If
             _OPPettyCashDto.DoCode = Me.hdnDocode.Value
             _OPPettyCashDto.PCN_AMOUNT = Me.txtAmount.Value
-            _OPPettyCashDto.PCC_DESC = Me.txtDescription.Value.Replace("'", "''")
+            _OPPettyCashDto.PCC_DESC = Me.txtDescription.Value
             _OPPettyCashDto.CN_CODE = Session("IpCounter").ToString
             _OPPettyCashDto.PCC_SLNO = hdnslno.Value
             Dim dt As DateTime
@@ -335,7 +335,7 @@ Partial Public Class IP_PettyCash
             objApplogDto.US_CODE = Session("UserCode").ToString
             objApplogDto.CREATED_US_CODE = Session("UserCode").ToString
             objApplogDto.apc_mhcode = Session("HoCode").ToString
-            objApplogDto.APC_REASON = hidReason.Value.Replace("'", "''")
+            objApplogDto.APC_REASON = hidReason.Value
             hdnedit.Value = "E"
             Return IPPettyCashBLL.SavePettyCash(_OPPettyCashDto, objApplogDto, hdnedit.Value)
 
@@ -370,7 +370,7 @@ Partial Public Class IP_PettyCash
             objApplogDto.US_CODE = Session("UserCode").ToString
             objApplogDto.CREATED_US_CODE = Session("UserCode").ToString
             objApplogDto.apc_mhcode = Session("HoCode").ToString
-            objApplogDto.APC_REASON = hidReason.Value.Replace("'", "''")
+            objApplogDto.APC_REASON = hidReason.Value
             hdnedit.Value = "D"
             Return IPPettyCashBLL.SavePettyCash(_OPPettyCashDto, objApplogDto, hdnedit.Value)
 
