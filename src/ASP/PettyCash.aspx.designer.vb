@@ -9,8 +9,6 @@ Namespace ASP
 
         Private Shared __initialized As Boolean
 
-        Private Shared __stringResource As Object
-
         Private Shared __fileDependencies As Object
 
         <DebuggerNonUserCode()>
@@ -18,7 +16,6 @@ Namespace ASP
             MyBase.New()
             Me.AppRelativeVirtualPath = "~/IP/PettyCash.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies(1) As String
                 dependencies(0) = "~/IP/PettyCash.aspx"
                 dependencies(1) = "~/IP/PettyCash.aspx.vb"
@@ -406,7 +403,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
             Dim hidUscodeControl As HtmlInputHidden = __BuildControlhidUscode()
             parser.AddParsedSubObject(hidUscodeControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1466, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            <div class=""AppBody"">" & vbCrLf & "                <table style=""width: 100%;"">" & vbCrLf & "                <tr align=""center"">" & vbCrLf & "                                                <td style="" color: Red; font-size: 20px;"">" & vbCrLf & "                                                    Petty Cash Entry" & vbCrLf & "                                                        " & vbCrLf & "                                                </td>" & vbCrLf & "                                                <td style=""width:50%; color: Red; font-size: 20px;"">" & vbCrLf & "                                                    "))
             Dim lblpettycashnoControl As HtmlGenericControl = __BuildControllblpettycashno()
             parser.AddParsedSubObject(lblpettycashnoControl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    "))
@@ -430,28 +427,28 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    "))
             Dim hdnauthcodeControl As HtmlInputHidden = __BuildControlhdnauthcode()
             parser.AddParsedSubObject(hdnauthcodeControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1466, 470, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                </td>" & vbCrLf & "                                                <td align=""right"">" & vbCrLf & "                                                    "))
             Dim lblCancelControl As HtmlGenericControl = __BuildControllblCancel()
             parser.AddParsedSubObject(lblCancelControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1936, 998, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                </td>" & vbCrLf & "                                                </tr>" & vbCrLf & "                    <tr>" & vbCrLf & "                        <td align=""right"">" & vbCrLf & "                            <table style=""width: 50%"">" & vbCrLf & "                                <tr>" & vbCrLf & "                                    <td style=""width: 20%"">" & vbCrLf & "                                        Reason" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 2%"">" & vbCrLf & "                                        :" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 400px"">" & vbCrLf & "                                        "))
             Dim ddlTypeControl As DropDownList = __BuildControlDdlType()
             parser.AddParsedSubObject(ddlTypeControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2934, 601, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    </td>" & vbCrLf & "                                </tr>" & vbCrLf & "                                <tr>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        Person/Doc" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        :" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        "))
             Dim txtdoctorControl As HtmlInputText = __BuildControltxtdoctor()
             parser.AddParsedSubObject(txtdoctorControl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                                "))
             Dim hdnDocodeControl As HtmlInputHidden = __BuildControlhdnDocode()
             parser.AddParsedSubObject(hdnDocodeControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3535, 620, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    </td>" & vbCrLf & "                                </tr>" & vbCrLf & "                                <tr>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        Amount" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        :" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        "))
             Dim txtAmountControl As HtmlInputText = __BuildControltxtAmount()
             parser.AddParsedSubObject(txtAmountControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4155, 500, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                       " & vbCrLf & "                                    </td>" & vbCrLf & "                                </tr>" & vbCrLf & "                                <tr>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        Description" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        :" & vbCrLf & "                                    </td>" & vbCrLf & "                                    <td>" & vbCrLf & "                                        "))
             Dim txtDescriptionControl As HtmlInputText = __BuildControltxtDescription()
             parser.AddParsedSubObject(txtDescriptionControl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                                "))
             Dim hidDescriptionControl As HtmlInputHidden = __BuildControlhidDescription()
             parser.AddParsedSubObject(hidDescriptionControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4655, 855, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    </td>" & vbCrLf & "                                </tr>" & vbCrLf & "                            </table>" & vbCrLf & "                        </td>                        " & vbCrLf & "                    </tr>" & vbCrLf & "                </table>" & vbCrLf & "                "))
             Dim hdnChangedControl As HtmlInputHidden = __BuildControlhdnChanged()
             parser.AddParsedSubObject(hdnChangedControl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                " & vbCrLf & "                <button id=""btnClose"" class=""NewButton"" accesskey=""O"" tabindex=""6"" style=""width: 100px;" & vbCrLf & "                    height: 30px; margin-left: 1%;float:right;"">" & vbCrLf & "                    Close [Alt+O]</button>" & vbCrLf & "                   "))
@@ -472,7 +469,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
             Dim btnClrControl As HtmlInputButton = __BuildControlbtnClr()
             parser.AddParsedSubObject(btnClrControl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5510, 690, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            </div>" & vbCrLf & "            <div class=""AppFormRight"">" & vbCrLf & "                <table style=""width: 95%; border: 1px solid #DADADA; margin-top: 10%;"">" & vbCrLf & "                    <tr>" & vbCrLf & "                        <td>" & vbCrLf & "                            <b>Remarks</b>" & vbCrLf & "                            "))
             Dim txtreasonControl As TextBox = __BuildControltxtreason()
             parser.AddParsedSubObject(txtreasonControl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        </td>" & vbCrLf & "                    </tr>" & vbCrLf & "                </table>" & vbCrLf & "            </div>" & vbCrLf & "        "))
@@ -541,9 +538,9 @@ Namespace ASP
         End Sub
 
         Private Sub __Render__control1(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 6200, 15208, True)
+            __w.Write(vbCrLf & "<html>" & vbCrLf & "<head>" & vbCrLf & "<link href=""../css/MasterRenralor.css"" rel=""stylesheet"" type=""text/css"" />" & vbCrLf & "    <script src=""../js/jquery-latest.js"" type=""text/javascript""></script>" & vbCrLf & "    <script src=""../js/MasterRenralor.js"" type=""text/javascript""></script>" & vbCrLf & vbCrLf & "    <script src='../js/jquery-ui.min.js'></script>" & vbCrLf & "    <link href=""../css/jquery-ui.css"" rel=""stylesheet"" />" & vbCrLf & "    <script src=""../js/PettyCash.js?v=4"" type=""text/javascript""></script>" & vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "        var HoCode = '")
             __w.Write(Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 21408, 17719, True)
+            __w.Write("';" & vbCrLf & "    </script>" & vbCrLf & "</head>" & vbCrLf & "<body>" & vbCrLf & "    ")
             parameterContainer.Controls(0).RenderControl(__w)
             __w.Write(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf)
         End Sub
@@ -551,7 +548,6 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Protected Overrides Sub FrameworkInitialize()
             MyBase.FrameworkInitialize()
-            Me.SetStringResourcePointer(__stringResource, 0)
             __BuildControlTree(Me)
             AddWrappedFileDependencies(__fileDependencies)
             Request.ValidateInput()
