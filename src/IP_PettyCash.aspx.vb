@@ -407,4 +407,21 @@ Partial Public Class IP_PettyCash
             End If
         End If
     End Sub
+
+    ' Person/Doc lookup: code and name of the doctors whose name holds the typed text.
+    <WebMethod()>
+    Public Shared Function GetDoctors(ByVal prefix As String) As String()()
+        Return ToRows(New IPPettyCashBLL().GetDoctors(prefix))
+    End Function
+
+    ' Search: the signed-in hospital's entries whose number or description matches, newest first.
+    <WebMethod(EnableSession:=True)>
+    Public Shared Function SearchPettyCash(ByVal text As String) As String()()
+        If HttpContext.Current.Session("UserCode") Is Nothing Then Return New String()() {}
+        Return ToRows(New IPPettyCashBLL().SearchPettyCash(HttpContext.Current.Session("HoCode").ToString, text))
+    End Function
+
+    Private Shared Function ToRows(ByVal dt As DataTable) As String()()
+        Return (From row As DataRow In dt.Rows Select row.ItemArray.Select(Function(value) value.ToString).ToArray).ToArray
+    End Function
 End Class

@@ -146,4 +146,24 @@ Public Class PettyCashTests
         Assert.Equal(New Object() {10D, DBNull.Value}, New Object() {Row(serial)("pcn_amount"), Row(serial)("pcc_cancel")})
     End Sub
 
+    <Fact>
+    Public Sub DoctorChosenFromTheLookupComesBackWithTheEntry()
+        Dim site As Site = SignedIn("ADMIN")
+        Dim found As String = site.PageMethod("GetDoctors", "{""prefix"":""chen""}")
+        Assert.Equal("{""d"":[[""D003"",""Dr. Chen Li""]]}", found)
+        Dim serial As String = Save(site, Entry("0", "15", "Lab courier", Regex.Match(found, "D\d+").Value))
+        site.Open(serial)
+        Assert.Equal("Dr. Chen Li", site.Shown("txtdoctor"))
+    End Sub
+
+    <Fact>
+    Public Sub SearchFindsAnEntryByNumberAndByDescriptionOnlyWhenSignedIn()
+        Dim site As Site = SignedIn("ADMIN", "IP7")
+        Dim serial As String = Save(site, Entry("1", "33.3", "Courier to lab 7"))
+        Dim number As String = Row(serial)("pc_no").ToString()
+        Assert.Contains("[""" & serial & """,""" & number & """,", site.PageMethod("SearchPettyCash", "{""text"":""" & number & """}"))
+        Assert.Contains("""Payment"",""33.30"",""Courier to lab 7"",""""]", site.PageMethod("SearchPettyCash", "{""text"":""to lab 7""}"))
+        Assert.Equal("{""d"":[]}", New Site().PageMethod("SearchPettyCash", "{""text"":""to lab 7""}"))
+    End Sub
+
 End Class

@@ -29,6 +29,12 @@ Public Class Site
         Return Send(HttpMethod.Post, Address.PathAndQuery, fields)
     End Function
 
+    ' Calls a page method of the page as its scripts do, and returns the JSON answer.
+    Public Function PageMethod(ByVal name As String, ByVal json As String) As String
+        Dim content As New StringContent(json, Text.Encoding.UTF8, "application/json")
+        Return client.PostAsync(BaseUrl & "/IP/PettyCash.aspx/" & name, content).Result.Content.ReadAsStringAsync().Result
+    End Function
+
     Private Function Send(ByVal method As HttpMethod, ByVal path As String, ByVal fields As Dictionary(Of String, String)) As String
         Dim request As New HttpRequestMessage(method, BaseUrl & path)
         If fields IsNot Nothing Then request.Content = New FormUrlEncodedContent(fields)

@@ -22,6 +22,19 @@ Namespace Cylaza.Mediware.CAS.Core
                                       "FROM petty_cash p LEFT JOIN doctor_master d ON d.do_code = p.do_code WHERE p.pcc_slno = @p0", slno)
         End Function
 
+        ' Code and name of the doctors whose name holds the text.
+        Public Function GetDoctors(ByVal text As String) As DataTable
+            Return SqlHelper.GetTable("SELECT do_code, doc_name FROM doctor_master WHERE doc_name ILIKE '%' || @p0 || '%' ORDER BY doc_name", text)
+        End Function
+
+        ' The hospital's entries whose number is the text or whose description holds it, newest first.
+        Public Function SearchPettyCash(ByVal hospitalCode As String, ByVal text As String) As DataTable
+            Return SqlHelper.GetTable("SELECT p.pcc_slno, p.pc_no, to_char(p.pcd_date, 'DD/MM/YYYY'), CASE p.pcc_type WHEN 'P' THEN 'Payment' ELSE 'Receipt' END, " &
+                                      "round(p.pcn_amount, h.ho_decimal), p.pcc_desc, CASE p.pcc_cancel WHEN 'C' THEN 'Cancelled' ELSE '' END " &
+                                      "FROM petty_cash p JOIN hospital_master h ON h.ho_code = p.pcc_mhcode " &
+                                      "WHERE p.pcc_mhcode = @p0 AND (p.pc_no::text = @p1 OR p.pcc_desc ILIKE '%' || @p1 || '%') ORDER BY p.pcd_date DESC, p.pcc_slno DESC", hospitalCode, text)
+        End Function
+
         ' How many cash closes the counter and user have for that day.
         Public Function GetOPdayclose(ByVal slno As String, ByVal counterCode As String, ByVal userCode As String, ByVal day As Date) As Integer
             Return SqlHelper.GetValue("SELECT COUNT(*) FROM cash_close WHERE cn_code = @p0 AND us_code = @p1 AND cc_date = @p2", counterCode, userCode, day.Date)
