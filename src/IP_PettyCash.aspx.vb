@@ -42,9 +42,9 @@ Partial Public Class IP_PettyCash
                 Dim d As DateTime
                 Dim Status As Boolean = False
                 Dim dd As String
-                dd = CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InstalledUICulture)
+                dd = CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                 Status = DateTime.TryParseExact(dd, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
-                lbldate.InnerText = d.ToString("dd/MM/yyyy")
+                lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                 countercode = Session("IpCounter").ToString
                 lblpettycashno.InnerText = IPPettyCashBLL.GePettyCashNo(countercode)
                 hdnedit.Value = "S"
@@ -108,8 +108,8 @@ Partial Public Class IP_PettyCash
                 If SavePettyCash() Then
                     Clear()
                     btnPrint.Disabled = False
-                    Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InstalledUICulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
-                    lbldate.InnerText = d.ToString("dd/MM/yyyy")
+                    Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
+                    lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                     lblpettycashno.InnerText = IPPettyCashBLL.GePettyCashNo(Session("IpCounter").ToString)
                     RunScript(" $('#divconfirmation').text('Data saved successfully. Do you want to print?'); ShowPrintDialog();")
                 Else
@@ -130,8 +130,8 @@ Partial Public Class IP_PettyCash
                             Clear()
                             btnPrint.Disabled = False
                             btDelete.Disabled = True
-                            Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InstalledUICulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
-                            lbldate.InnerText = d.ToString("dd/MM/yyyy")
+                            Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
+                            lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                             lblpettycashno.InnerText = IPPettyCashBLL.GePettyCashNo(Session("IpCounter").ToString)
                             RunScript("ShowError('Info','Data Updated Successfully.')")
                         Else
