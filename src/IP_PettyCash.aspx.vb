@@ -46,7 +46,7 @@ Partial Public Class IP_PettyCash
                 Status = DateTime.TryParseExact(dd, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
                 lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                 countercode = Session("IpCounter").ToString
-                lblpettycashno.InnerText = IPPettyCashBLL.GePettyCashNo(countercode)
+                lblpettycashno.InnerText = IPPettyCashBLL.GetPettyCashNo(countercode)
                 hdnedit.Value = "S"
                 btnPrint.Disabled = True
                 btDelete.Disabled = True
@@ -110,7 +110,7 @@ Partial Public Class IP_PettyCash
                     btnPrint.Disabled = False
                     Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
                     lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
-                    lblpettycashno.InnerText = IPPettyCashBLL.GePettyCashNo(Session("IpCounter").ToString)
+                    lblpettycashno.InnerText = IPPettyCashBLL.GetPettyCashNo(Session("IpCounter").ToString)
                     RunScript(" $('#divconfirmation').text('Data saved successfully. Do you want to print?'); ShowPrintDialog();")
                 Else
                     RunScript("ShowError('Error','Data cannot be saved')")
@@ -132,7 +132,7 @@ Partial Public Class IP_PettyCash
                             btDelete.Disabled = True
                             Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
                             lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
-                            lblpettycashno.InnerText = IPPettyCashBLL.GePettyCashNo(Session("IpCounter").ToString)
+                            lblpettycashno.InnerText = IPPettyCashBLL.GetPettyCashNo(Session("IpCounter").ToString)
                             RunScript("ShowError('Info','Data Updated Successfully.')")
                         Else
                             RunScript("ShowError('Error','Data cannot be saved')")

@@ -7,7 +7,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Inherits OPPettyCashBLL
 
         ' The next petty cash number of the counter.
-        Public Function GePettyCashNo(ByVal counterCode As String) As String
+        Public Function GetPettyCashNo(ByVal counterCode As String) As String
             Return SqlHelper.GetValue("SELECT COALESCE(MAX(pc_no), 0) + 1 FROM petty_cash WHERE cn_code = @p0", counterCode).ToString()
         End Function
 
