@@ -40,10 +40,9 @@ Partial Public Class IP_PettyCash
 
                 localGenFun.CheckSession()
                 Dim d As DateTime
-                Dim Status As Boolean = False
                 Dim dd As String
-                dd = CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
-                Status = DateTime.TryParseExact(dd, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
+                dd = IPPettyCashBLL.GetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+                DateTime.TryParseExact(dd, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
                 lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                 countercode = Session("IpCounter").ToString
                 lblpettycashno.InnerText = IPPettyCashBLL.GetPettyCashNo(countercode)
@@ -74,7 +73,6 @@ Partial Public Class IP_PettyCash
         Try
             opval = ""
             Dim d As DateTime
-            Dim Status3 As Boolean
 
             Dim objuserdal As New UserProfileDAL
             Dim ObjUserRightsDto As UserRightsDto = objuserdal.GetUserRightsByUniqueid(Session("UserCode"), "IP", "IPPETTYCASH", Session("HoCode"))
@@ -108,7 +106,7 @@ Partial Public Class IP_PettyCash
                 If SavePettyCash() Then
                     Clear()
                     btnPrint.Disabled = False
-                    Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
+                    DateTime.TryParseExact(IPPettyCashBLL.GetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
                     lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                     lblpettycashno.InnerText = IPPettyCashBLL.GetPettyCashNo(Session("IpCounter").ToString)
                     RunScript(" $('#divconfirmation').text('Data saved successfully. Do you want to print?'); ShowPrintDialog();")
@@ -130,7 +128,7 @@ Partial Public Class IP_PettyCash
                             Clear()
                             btnPrint.Disabled = False
                             btDelete.Disabled = True
-                            Status3 = DateTime.TryParseExact(CDate(IPPettyCashBLL.GetDate).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
+                            DateTime.TryParseExact(IPPettyCashBLL.GetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, d)
                             lbldate.InnerText = d.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                             lblpettycashno.InnerText = IPPettyCashBLL.GetPettyCashNo(Session("IpCounter").ToString)
                             RunScript("ShowError('Info','Data Updated Successfully.')")
@@ -183,7 +181,7 @@ Partial Public Class IP_PettyCash
             If intmonth = 1 Then
                 strfinyear = dtcurrentsystemdate.Year
             Else
-                If Convert.ToInt32(dtcurrentsystemdate.Month) >= intmonth Then
+                If dtcurrentsystemdate.Month >= intmonth Then
                     strfinyear = dtcurrentsystemdate.ToString("yy") + (Convert.ToInt64(dtcurrentsystemdate.ToString("yy")) + 1).ToString
                 Else
                     strfinyear = (Convert.ToInt64(dtcurrentsystemdate.ToString("yy")) - 1).ToString + dtcurrentsystemdate.ToString("yy")
